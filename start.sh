@@ -9,6 +9,10 @@ dotnet build HRSuite.slnx -v q -nologo
 export HRAPI_DATABASE="${HRAPI_DATABASE:-$PWD/hrapi.db}" HRAPI_LOG="${HRAPI_LOG:-$PWD/hrapi.log}"
 case "${1:-}" in
   uploader)
+    export HRAPI_SQLSERVER_PORT="${HRAPI_SQLSERVER_PORT:-14330}"
+    export HRAPI_SQLSERVER="Server=127.0.0.1,$HRAPI_SQLSERVER_PORT;Database=HR;User Id=hr;Password=hr;Encrypt=false"
+    mono stubs/SqlServerStandIn/bin/Debug/net48/SqlServerStandIn.exe & server=$!
+    trap 'kill $server' EXIT
     mono stubs/HostExample/bin/Debug/net48/HostExample.exe ;;
   chart)
     mono 002_OrganisationalChart/src/bin/Debug/net48/OrganisationalChart.exe ;;
