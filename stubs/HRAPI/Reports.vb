@@ -6,7 +6,7 @@ Public Class CAppData
     ''' <summary>The host's folder, ending with a path separator.</summary>
     Public ReadOnly Property ApplicationFolder As String
         Get
-            Return AppDomain.CurrentDomain.BaseDirectory
+            Return AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
         End Get
     End Property
 
