@@ -15,6 +15,9 @@ Public MustInherit Class HostTest
         Environment.SetEnvironmentVariable("HRAPI_DATABASE", Path.Combine(Folder, "hr.db"))
         Environment.SetEnvironmentVariable("HRAPI_LOG", Path.Combine(Folder, "hr.log"))
         Environment.SetEnvironmentVariable("HRAPI_USER", Nothing)
+        ' Mono's file dialog falls back to the Desktop when the folder it last used (an earlier
+        ' test's) is gone, and refuses to open a file while that folder is missing too.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         ' The host creates its database from the seed on first use.
         Call New HRAPI.CSettings().GetSetting(0)
     End Sub
