@@ -156,7 +156,7 @@ Partial Public Class frmBulkUploader
                             End If
 
 
-                            If RowData.GetUpperBound(0) > 3 Then
+                            If RowData.GetUpperBound(0) > 2 Then
                                 Days = RowData(3).Trim
                                 If Days.Length = 0 Then Days = "0"
                                 ' A non-numeric value is logged but the row still goes into the
@@ -165,7 +165,7 @@ Partial Public Class frmBulkUploader
                                 If Not IsNumeric(Days) Then LogLine(i + 1, Rows(i))
                             End If
 
-                            If RowData.GetUpperBound(0) > 4 Then
+                            If RowData.GetUpperBound(0) > 3 Then
                                 CashValue = RowData(4).Trim
                                 If CashValue.Length = 0 Then CashValue = "0"
                                 If Not IsNumeric(CashValue) Then LogLine(i + 1, Rows(i))
@@ -195,13 +195,13 @@ Partial Public Class frmBulkUploader
 
                             End If
 
-                            If RowData.GetUpperBound(0) > 3 Then
+                            If RowData.GetUpperBound(0) > 2 Then
                                 Days = RowData(3).Trim
                                 If Days.Length = 0 Then Days = "0"
                                 If Not IsNumeric(Days) Then LogLine(i + 1, Rows(i))
                             End If
 
-                            If RowData.GetUpperBound(0) > 4 Then
+                            If RowData.GetUpperBound(0) > 3 Then
                                 CashValue = RowData(4).Trim
                                 If CashValue.Length = 0 Then CashValue = "0"
                                 If Not IsNumeric(CashValue) Then LogLine(i + 1, Rows(i))
@@ -843,12 +843,12 @@ Partial Public Class frmBulkUploader
 
             ' Row 0 is treated as the header and never previewed.
             StartRow = 1
-            lblRecords.Text = Rows.GetUpperBound(0) - 1
+            lblRecords.Text = Rows.GetUpperBound(0)
 
         Else
 
             StartRow = 0
-            lblRecords.Text = Rows.GetUpperBound(0)
+            lblRecords.Text = Rows.GetUpperBound(0) + 1
 
         End If
 

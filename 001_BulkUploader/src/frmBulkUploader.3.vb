@@ -230,9 +230,9 @@ Partial Public Class frmBulkUploader
                 Else
                     pRecord.Gender = "Male"
                 End If
-                If lstStuff.SubItems(5).Text.ToLower.Contains("m") Then
+                If lstStuff.SubItems(7).Text.ToLower.Contains("m") Then
                     pRecord.MaritalStatus = "Married"
-                ElseIf lstStuff.SubItems(5).Text.ToLower.Contains("w") Then
+                ElseIf lstStuff.SubItems(7).Text.ToLower.Contains("w") Then
                     pRecord.MaritalStatus = "Widowed"
                 Else
                     pRecord.MaritalStatus = "Single"
@@ -703,6 +703,9 @@ Partial Public Class frmBulkUploader
         lvwLeaveBalances.Items.Clear()
         lvwLoanBalances.Items.Clear()
         lvwAddresses.Items.Clear()
+        lvwStartDates.Items.Clear()
+        lvwEarningsDeductions.Items.Clear()
+        lvwBankDetails.Items.Clear()
     End Sub
 
     Private Sub mnuSaveSettings_Click(sender As Object, e As EventArgs) Handles mnuSaveSettings.Click

@@ -180,7 +180,7 @@ Partial Class frmBulkUploader
                         LoanTypeID = MyLoan.GetLoanTypeID(LoanType)
 
                         'test and load the emp details
-                        If MyEmployeeDetails.EmployeeNumber <> EmployeeNumber Then MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
+                        If MyEmployeeDetails Is Nothing OrElse MyEmployeeDetails.EmployeeNumber <> EmployeeNumber Then MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
 
                         ' The subitem order here fixes the indexes the import reads: 2 to 9 are

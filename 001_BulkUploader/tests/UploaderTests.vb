@@ -84,6 +84,7 @@ Public Class EmployeeTests
         Assert.Equal("Imported", Uploader.lvwEmployees.Items(0).SubItems(15).Text)
         Dim Id = Scalar("SELECT CandidateID FROM Employees WHERE EmployeeNumber = 'E100'")
         Assert.Equal("Jane Doe 1990-02-01 Female 9001010001 DL77 3 2", Scalar("SELECT Firstname || ' ' || Surname || ' ' || DateofBirth || ' ' || Gender || ' ' || IDNumber || ' ' || DriversLicence || ' ' || Jcode || ' ' || BusinessUnitID FROM Employees WHERE CandidateID = " & Id))
+        Assert.Equal("Married", Scalar("SELECT MaritalStatus FROM Employees WHERE CandidateID = " & Id))
         Assert.Equal("2020-03-01 2021-02-28", Scalar("SELECT StartDate || ' ' || EndDate FROM EmploymentHistory WHERE CandidateID = " & Id))
         Assert.Equal(30000.0, Scalar("SELECT BasicSalary FROM Payroll WHERE CandidateID = " & Id))
     End Sub
