@@ -5,11 +5,15 @@ Imports Mono.Data.Sqlite
 
 Friend Module Database
 
+    ''' <summary>A host file: the path in the environment variable, else the file beside the host.</summary>
+    Friend Function HostFile(Variable As String, FileName As String) As String
+        Dim Setting As String = System.Environment.GetEnvironmentVariable(Variable)
+        Return If(String.IsNullOrEmpty(Setting), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, FileName), Setting)
+    End Function
+
     Friend ReadOnly Property Path As String
         Get
-            Dim Setting As String = System.Environment.GetEnvironmentVariable("HRAPI_DATABASE")
-            If String.IsNullOrEmpty(Setting) Then Setting = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hrapi.db")
-            Return Setting
+            Return HostFile("HRAPI_DATABASE", "hrapi.db")
         End Get
     End Property
 

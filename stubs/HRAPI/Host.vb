@@ -58,9 +58,7 @@ Public Class CErrors
     ''' <summary>The host log file: HRAPI_LOG, default hrapi.log beside the host.</summary>
     Private Shared ReadOnly Property LogPath As String
         Get
-            Dim Setting As String = System.Environment.GetEnvironmentVariable("HRAPI_LOG")
-            If String.IsNullOrEmpty(Setting) Then Setting = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hrapi.log")
-            Return Setting
+            Return HostFile("HRAPI_LOG", "hrapi.log")
         End Get
     End Property
 
