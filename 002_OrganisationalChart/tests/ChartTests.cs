@@ -22,6 +22,9 @@ namespace OrganisationalChart.Tests
         public ChartTests()
         {
             Directory.CreateDirectory(Folder);
+            // Mono's file dialog falls back to the Desktop when the folder it last used (kept in
+            // ~/.mono, from any earlier run) is gone, and refuses to work while that is missing too.
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory));
             Environment.SetEnvironmentVariable("HRAPI_DATABASE", Path.Combine(Folder, "hr.db"));
             Environment.SetEnvironmentVariable("HRAPI_LOG", Path.Combine(Folder, "hr.log"));
             Environment.SetEnvironmentVariable("HRAPI_USER", null);
