@@ -77,6 +77,12 @@ Friend Module Database
         Return If(Table.Rows.Count > 0, Table.Rows(0), Nothing)
     End Function
 
+    ''' <summary>The id of the row whose name is given, matched in any case; 0 when there is none.</summary>
+    Friend Function IdByName(Table As String, IdColumn As String, NameColumn As String, Name As String) As Integer
+        Dim Found As DataRow = Row("SELECT " & IdColumn & " FROM " & Table & " WHERE " & NameColumn & " = @p0 COLLATE NOCASE", Name)
+        Return If(Found Is Nothing, 0, CInt(Found(0)))
+    End Function
+
     Friend Function Text(Value As Object) As String
         Return If(IsDBNull(Value) OrElse Value Is Nothing, "", CStr(Value))
     End Function

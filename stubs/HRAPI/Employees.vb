@@ -84,8 +84,7 @@ Public Class CJobTitles
     Public Jcode As Integer
 
     Public Sub New(title As String)
-        Dim Found As DataRow = Row("SELECT Jcode FROM JobTitles WHERE Title = @p0 COLLATE NOCASE", title)
-        If Found IsNot Nothing Then Jcode = CInt(Found(0))
+        Jcode = IdByName("JobTitles", "Jcode", "Title", title)
     End Sub
 
 End Class
@@ -99,8 +98,7 @@ Public Class CBusinessUnitMapping
     End Sub
 
     Public Sub New(name As String)
-        Dim Unit As DataRow = Row("SELECT BusinessUnitID FROM BusinessUnits WHERE Name = @p0 COLLATE NOCASE", name)
-        If Unit IsNot Nothing Then BusinessUnitID = CInt(Unit(0))
+        BusinessUnitID = IdByName("BusinessUnits", "BusinessUnitID", "Name", name)
     End Sub
 
     ''' <summary>Binds the business units to the combo box, with an Integer value.</summary>

@@ -4,8 +4,7 @@ Public Class CLeaveType
 
     ''' <summary>0 when the leave type is unknown.</summary>
     Public Function GetLeaveTypeID(name As String) As Integer
-        Dim Leave As DataRow = Row("SELECT LeaveID FROM LeaveTypes WHERE Name = @p0 COLLATE NOCASE", name)
-        Return If(Leave Is Nothing, 0, CInt(Leave(0)))
+        Return IdByName("LeaveTypes", "LeaveID", "Name", name)
     End Function
 
 End Class
@@ -37,8 +36,7 @@ Public Class CLoans
 
     ''' <summary>0 when the loan type is unknown.</summary>
     Public Function GetLoanTypeID(name As String) As Integer
-        Dim Loan As DataRow = Row("SELECT LoanTypeID FROM LoanTypes WHERE Name = @p0 COLLATE NOCASE", name)
-        Return If(Loan Is Nothing, 0, CInt(Loan(0)))
+        Return IdByName("LoanTypes", "LoanTypeID", "Name", name)
     End Function
 
     ''' <summary>Sets the balance and monthly repayment of the employee's latest loan.</summary>
