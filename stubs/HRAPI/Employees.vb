@@ -188,7 +188,7 @@ Public Class CPayroll
 
     Public Sub Save()
         Execute("INSERT OR IGNORE INTO Payroll (CandidateID) VALUES (@p0)", CandidateID)
-        Execute("UPDATE Payroll SET DateOfEngagement = @p1, BasicSalary = @p2, Bank = @p3, BranchCode = @p4, AccountNumber = @p5, TaxNumber = @p6 WHERE CandidateID = @p0", CandidateID, DateOfEngagement, BasicSalary, Bank, BranchCode, AccountNumber, TaxNumber)
+        Execute("UPDATE Payroll SET DateOfEngagement = @p1, Bank = @p2, BranchCode = @p3, AccountNumber = @p4, TaxNumber = @p5 WHERE CandidateID = @p0", CandidateID, DateOfEngagement, Bank, BranchCode, AccountNumber, TaxNumber)
     End Sub
 
     Public Sub SaveBasicSalary()
