@@ -118,14 +118,6 @@ Partial Public Class frmBulkUploader
         Try
 
             Dim CandidateID As String
-            Dim StartDate As String = ""
-            Dim EndDate As String = ""
-
-            ' These are set once before the loop and only overwritten when a row supplies them, as
-            ' are StartDate and EndDate. A row without those columns, or with a range that doesn't
-            ' split into two parts, keeps the previous row's values.
-            Dim Days As String = "0"
-            Dim CashValue As String = "0"
 
             Dim DateSplit() As String
             Dim LeaveTypeID As String
@@ -133,6 +125,10 @@ Partial Public Class frmBulkUploader
             LoadRows(ImportFile)
 
             For i = StartRow To Rows.GetUpperBound(0)
+                Dim StartDate As String = ""
+                Dim EndDate As String = ""
+                Dim Days As String = "0"
+                Dim CashValue As String = "0"
 
                 Try
 
@@ -147,7 +143,7 @@ Partial Public Class frmBulkUploader
                             ' Combined mode expects "start - end" in the third field, e.g.
                             ' "01/03/2020 - 05/03/2020". If the date format itself contains "-",
                             ' the split gives more than two parts and the dates are left
-                            ' unchanged.
+                            ' empty.
                             DateSplit = RowData(2).Split("-")
 
                             If DateSplit.GetUpperBound(0) = 1 Then

@@ -24,17 +24,17 @@ Partial Public Class frmBulkUploader
             Dim Telephone As String
             Dim Cellphone As String
             Dim Email As String
-            Dim Position As String = ""
-            Dim StartDate As String = ""
-            Dim EndDate As String = ""
-            Dim Basic As String = ""
-            Dim BusinessUnit As String = ""
             LoadRows(ImportFile)
             Try
                 ' The counter i is the form field that LoadRowData reads, not a local. This Try
                 ' wraps the whole loop, so an exception on one row logs that row and ends the
                 ' load. Later rows are not listed.
                 For i = StartRow To Rows.GetUpperBound(0)
+                    Dim Position As String = ""
+                    Dim StartDate As String = ""
+                    Dim EndDate As String = ""
+                    Dim Basic As String = ""
+                    Dim BusinessUnit As String = ""
                     If Rows(i).Trim.Length > 0 Then
                         LoadRowData()
                         EmployeeNumber = RowData(0).Trim
