@@ -101,6 +101,20 @@ Public Class ImportTests
         Assert.Equal("Imported", Status(Uploader.lvwBankDetails))
         Assert.Equal("Second Bank 198765 7788 T999 52000.0", Scalar("SELECT Bank || ' ' || BranchCode || ' ' || AccountNumber || ' ' || TaxNumber || ' ' || BasicSalary FROM Payroll WHERE CandidateID = 3"))
         Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM Payroll WHERE Bank = 'Wrong Bank'"))
+        ' A line without tax number and salary changes the bank details and keeps the salary.
+        Import(Uploader.cmdBrowseBankDetails, Uploader.cmdImportBankDetails, "E003|Third Bank|1|2")
+        Assert.Equal("Third Bank 1 2 52000.0", Scalar("SELECT Bank || ' ' || BranchCode || ' ' || AccountNumber || ' ' || BasicSalary FROM Payroll WHERE CandidateID = 3"))
+    End Sub
+
+    <Theory>
+    <InlineData("cmdEmployeeBrowse", "E204|Amy|Full|1/2/1990|F|1|2|Single|3|a@b.c|Sales Clerk|1/3/2020|28/2/2021|21000|Sales", "E205|Bob|Short|1/2/1991|M|4|5|Single|6|b@b.c",
+                "SELECT e.Surname || ' ' || COUNT(h.CandidateID) || ' ' || IFNULL(MAX(p.BasicSalary), 0) FROM Employees e LEFT JOIN EmploymentHistory h ON h.CandidateID = e.CandidateID LEFT JOIN Payroll p ON p.CandidateID = e.CandidateID WHERE e.EmployeeNumber = 'E205'", "Short 0 0")>
+    <InlineData("cmdBrowseLeave", "E002|Annual|1/3/2024|5/3/2024|2|250", "E003|Annual|1/3/2024|5/3/2024",
+                "SELECT Days || ' ' || CashValue FROM LeaveApplications WHERE CandidateID = 3", "0.0 0.0")>
+    Sub ShortRowAfterAFullRowKeepsItsOwnBlanks(BrowseButton As String, FullRow As String, ShortRow As String, SQL As String, Expected As String)
+        Dim Clicked As Button = Uploader.Controls.Find(BrowseButton, True)(0)
+        Import(Clicked, Clicked.Parent.Controls.OfType(Of Button).Single(Function(Other) Other IsNot Clicked), FullRow, ShortRow)
+        Assert.Equal(Expected, Scalar(SQL))
     End Sub
 
     <Fact>
