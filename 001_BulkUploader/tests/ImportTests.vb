@@ -21,6 +21,11 @@ Public Class ImportTests
         ImportButton.PerformClick()
     End Sub
 
+    ''' <summary>The Import button on the same tab as this Browse button.</summary>
+    Private Function ImportButtonBeside(BrowseButton As Button) As Button
+        Return BrowseButton.Parent.Controls.OfType(Of Button).Single(Function(Other) Other IsNot BrowseButton)
+    End Function
+
     ''' <summary>The Result column of every row.</summary>
     Private Function Status(List As ListView) As String
         Return String.Join(" ", List.Items.Cast(Of ListViewItem).Select(Function(Item) Item.SubItems(Item.SubItems.Count - 1).Text))
@@ -113,7 +118,7 @@ Public Class ImportTests
                 "SELECT Days || ' ' || CashValue FROM LeaveApplications WHERE CandidateID = 3", "0.0 0.0")>
     Sub ShortRowAfterAFullRowKeepsItsOwnBlanks(BrowseButton As String, FullRow As String, ShortRow As String, SQL As String, Expected As String)
         Dim Clicked As Button = Uploader.Controls.Find(BrowseButton, True)(0)
-        Import(Clicked, Clicked.Parent.Controls.OfType(Of Button).Single(Function(Other) Other IsNot Clicked), FullRow, ShortRow)
+        Import(Clicked, ImportButtonBeside(Clicked), FullRow, ShortRow)
         Assert.Equal(Expected, Scalar(SQL))
     End Sub
 
@@ -143,7 +148,7 @@ Public Class ImportTests
         Pick(Clicked, "", Bad)
         Assert.Contains(Logged, Uploader.txtLog.Text)
         Assert.DoesNotContain("Line 2", Uploader.txtLog.Text)
-        Assert.False(Clicked.Parent.Controls.OfType(Of Button).Single(Function(Other) Other IsNot Clicked).Enabled)
+        Assert.False(ImportButtonBeside(Clicked).Enabled)
     End Sub
 
 End Class
