@@ -209,9 +209,10 @@ Partial Public Class frmBulkUploader
         For Each lstStuff In lvwEmployees.Items
             Try
                 Dim BusinessUnit As String
-                ' The same objects serve every row, so the ID and the end-date flag are cleared
-                ' here. The CandidateID checks further down depend on this reset.
+                ' The same objects serve every row, so the ID, the job code and the end-date flag
+                ' are cleared here. The CandidateID checks further down depend on this reset.
                 pRecord.CandidateID = 0
+                pRecord.Jcode = 0
                 pEmploymentHistory.CandidateID = 0
                 pEmploymentHistory.EndDateKnown = False
                 pRecord.Firstname = lstStuff.SubItems(1).Text.Trim
@@ -249,7 +250,7 @@ Partial Public Class frmBulkUploader
                 End If
                 If lstStuff.SubItems(10).Text.Trim.Length > 0 Then
                     pJobTitle = New CJobTitles(lstStuff.SubItems(10).Text.Trim)
-                    ' A title that has no job code leaves Jcode as it is.
+                    ' A title that has no job code leaves Jcode at 0.
                     If pJobTitle.Jcode > 0 Then pRecord.Jcode = pJobTitle.Jcode
                 End If
                 ' Save must run before the calls below. They pass pRecord.CandidateID, which was

@@ -113,7 +113,7 @@ Public Class ImportTests
 
     <Theory>
     <InlineData("cmdEmployeeBrowse", "E204|Amy|Full|1/2/1990|F|1|2|Single|3|a@b.c|Sales Clerk|1/3/2020|28/2/2021|21000|Sales", "E205|Bob|Short|1/2/1991|M|4|5|Single|6|b@b.c",
-                "SELECT e.Surname || ' ' || COUNT(h.CandidateID) || ' ' || IFNULL(MAX(p.BasicSalary), 0) FROM Employees e LEFT JOIN EmploymentHistory h ON h.CandidateID = e.CandidateID LEFT JOIN Payroll p ON p.CandidateID = e.CandidateID WHERE e.EmployeeNumber = 'E205'", "Short 0 0")>
+                "SELECT e.Surname || ' ' || COUNT(h.CandidateID) || ' ' || IFNULL(MAX(p.BasicSalary), 0) || ' ' || e.Jcode FROM Employees e LEFT JOIN EmploymentHistory h ON h.CandidateID = e.CandidateID LEFT JOIN Payroll p ON p.CandidateID = e.CandidateID WHERE e.EmployeeNumber = 'E205'", "Short 0 0 0")>
     <InlineData("cmdBrowseLeave", "E002|Annual|1/3/2024|5/3/2024|2|250", "E003|Annual|1/3/2024|5/3/2024",
                 "SELECT Days || ' ' || CashValue FROM LeaveApplications WHERE CandidateID = 3", "0.0 0.0")>
     Sub ShortRowAfterAFullRowKeepsItsOwnBlanks(BrowseButton As String, FullRow As String, ShortRow As String, SQL As String, Expected As String)
