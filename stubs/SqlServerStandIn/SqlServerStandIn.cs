@@ -4,8 +4,8 @@
 // statement runs as sent but for the [dbo]. schema, and stored procedures, whose bodies are kept in the
 // Procedures table with @names for their parameters. Both run on the HRAPI stand-in's SQLite file; the
 // answer is DONEPROC with the row count, or an ERROR token for what cannot run.
-// Settings: HRAPI_SQLSERVER_PORT (default 1433; 0 takes a free port), HRAPI_DATABASE (default hrapi.db
-// beside this program, created from ../hrapi.sql when missing). It prints "Listening on 127.0.0.1,<port>".
+// Settings: HRAPI_SQLSERVER_PORT (default 1433; 0 takes a free port), and the HRAPI stand-in's own
+// HRAPI_DATABASE, which its Database.Open finds and seeds. It prints "Listening on 127.0.0.1,<port>".
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -157,7 +157,7 @@ static class SqlServerStandIn
                 parameters = parameters.Skip(2).ToList();
             }
             else
-                using (var connection = Open())
+                using (var connection = HRAPI.Database.Open())
                 using (var command = new SqliteCommand("SELECT Body FROM Procedures WHERE Name = @Name COLLATE NOCASE", connection))
                 {
                     command.Parameters.AddWithValue("@Name", name);
@@ -222,26 +222,12 @@ static class SqlServerStandIn
 
     static int Execute(string sql, IEnumerable<KeyValuePair<string, object>> parameters)
     {
-        using (var connection = Open())
+        using (var connection = HRAPI.Database.Open())
         using (var command = new SqliteCommand(Regex.Replace(sql, @"(\[dbo\]|\bdbo)\.", "", RegexOptions.IgnoreCase), connection))
         {
             foreach (var parameter in parameters) command.Parameters.AddWithValue(parameter.Key, parameter.Value);
             return command.ExecuteNonQuery();
         }
-    }
-
-    static SqliteConnection Open()
-    {
-        string path = Environment.GetEnvironmentVariable("HRAPI_DATABASE");
-        if (string.IsNullOrEmpty(path)) path = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hrapi.db");
-        bool create = !File.Exists(path);
-        var connection = new SqliteConnection("Data Source=" + path);
-        connection.Open();
-        if (create)
-            using (var seed = new StreamReader(typeof(SqlServerStandIn).Assembly.GetManifestResourceStream("hrapi.sql")))
-            using (var command = new SqliteCommand(seed.ReadToEnd(), connection))
-                command.ExecuteNonQuery();
-        return connection;
     }
 
     // ERROR: number, state, class 16, message, server name, procedure name, line.
