@@ -68,18 +68,24 @@ End Class
 
 Public Module Dialogs
 
-    ''' <summary>Runs Answer on the next modal dialog once it shows.</summary>
-    Public Sub WhenDialogShows(Answer As Action(Of Form))
+    ''' <summary>Runs Answer on the form that Find returns once it shows. Disposing the result stops the wait.</summary>
+    Public Function WhenShown(Find As Func(Of Form), Answer As Action(Of Form)) As Timer
         Dim Poll As New Timer With {.Interval = 50}
         AddHandler Poll.Tick,
             Sub()
-                Dim Dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(Open) Open.Modal AndAlso Open.Visible)
-                If Dialog Is Nothing Then Return
+                Dim Found As Form = Find()
+                If Found Is Nothing OrElse Not Found.Visible Then Return
                 Poll.Stop()
                 Poll.Dispose()
-                Answer(Dialog)
+                Answer(Found)
             End Sub
         Poll.Start()
+        Return Poll
+    End Function
+
+    ''' <summary>Runs Answer on the next modal dialog once it shows.</summary>
+    Public Sub WhenDialogShows(Answer As Action(Of Form))
+        WhenShown(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(Open) Open.Modal AndAlso Open.Visible), Answer)
     End Sub
 
     ''' <summary>Answers the next file dialog by typing the file name and pressing Open or Save.</summary>

@@ -80,22 +80,17 @@ Public Class MenuTests
     Private Sub OnDashboard(Act As Action(Of frmExternalPayrollDashboard))
         Dim Uploader = OpenUploader()
         Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim Poll As New Timer With {.Interval = 50}
-        AddHandler Poll.Tick,
-            Sub()
-                Dim Dashboard = Application.OpenForms.OfType(Of frmExternalPayrollDashboard).FirstOrDefault()
-                If Dashboard Is Nothing OrElse Not Dashboard.Visible Then Return
-                Poll.Stop()
-                Try
-                    Act(Dashboard)
-                Catch ex As Exception
-                    Failure = ExceptionDispatchInfo.Capture(ex)
-                End Try
-                Dashboard.Close()
-            End Sub
-        Poll.Start()
-        Uploader.mnuExternalPayrollDashboard.PerformClick()
-        Poll.Dispose()
+        Using WhenShown(Function() Application.OpenForms.OfType(Of frmExternalPayrollDashboard).FirstOrDefault(),
+                        Sub(Dashboard)
+                            Try
+                                Act(CType(Dashboard, frmExternalPayrollDashboard))
+                            Catch ex As Exception
+                                Failure = ExceptionDispatchInfo.Capture(ex)
+                            End Try
+                            Dashboard.Close()
+                        End Sub)
+            Uploader.mnuExternalPayrollDashboard.PerformClick()
+        End Using
         Failure?.Throw()
     End Sub
 

@@ -4,23 +4,16 @@ Public Class OpenTests
     Inherits HostTest
 
     ''' <summary>Runs the host's call to Fill, acting on the window once it shows, then closing it.</summary>
-    Private Function RunFill(Optional Act As Action(Of frmBulkUploader) = Nothing) As frmBulkUploader
-        Dim Shown As frmBulkUploader = Nothing
+    Private Sub RunFill(Act As Action(Of frmBulkUploader))
         Dim Earlier As List(Of frmBulkUploader) = Application.OpenForms.OfType(Of frmBulkUploader).ToList()
-        Dim Poll As New Timer With {.Interval = 50}
-        AddHandler Poll.Tick,
-            Sub()
-                Shown = Application.OpenForms.OfType(Of frmBulkUploader).Except(Earlier).FirstOrDefault()
-                If Shown Is Nothing OrElse Not Shown.Visible Then Return
-                Poll.Stop()
-                Act?.Invoke(Shown)
-                Shown.Close()
-            End Sub
-        Poll.Start()
-        Assert.Equal(0, MainEntry.Fill(Nothing))
-        Poll.Dispose()
-        Return Shown
-    End Function
+        Using WhenShown(Function() Application.OpenForms.OfType(Of frmBulkUploader).Except(Earlier).FirstOrDefault(),
+                        Sub(Shown)
+                            Act(CType(Shown, frmBulkUploader))
+                            Shown.Close()
+                        End Sub)
+            Assert.Equal(0, MainEntry.Fill(Nothing))
+        End Using
+    End Sub
 
     <Fact>
     Sub OpensWithTheHostSettings()
