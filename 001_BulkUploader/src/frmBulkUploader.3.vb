@@ -209,10 +209,12 @@ Partial Public Class frmBulkUploader
         For Each lstStuff In lvwEmployees.Items
             Try
                 Dim BusinessUnit As String
-                ' The same objects serve every row, so the ID, the job code and the end-date flag
-                ' are cleared here. The CandidateID checks further down depend on this reset.
+                ' The same objects serve every row, so the ID, the job code, the birth date and the
+                ' end-date flag are cleared here. The CandidateID checks further down depend on this
+                ' reset.
                 pRecord.CandidateID = 0
                 pRecord.Jcode = 0
+                pRecord.DateofBirth = Nothing
                 pEmploymentHistory.CandidateID = 0
                 pEmploymentHistory.EndDateKnown = False
                 pRecord.Firstname = lstStuff.SubItems(1).Text.Trim
@@ -269,10 +271,12 @@ Partial Public Class frmBulkUploader
                 ' EndDateKnown is set, so the history is then saved without an end date.
                 Try
                     If lstStuff.SubItems(11).Text.Trim.Length > 0 Then
+                        ' A bad start date throws before the CandidateID is set, so no history is
+                        ' saved for this row.
+                        pEmploymentHistory.StartDate = Date.ParseExact(lstStuff.SubItems(11).Text, My.Settings.DateFormat, Provider)
                         pEmploymentHistory.CandidateID = pRecord.CandidateID
                         pEmploymentHistory.Jcode = pRecord.Jcode
                         pEmploymentHistory.BusinessUnitID = pRecord.BusinessUnitID
-                        pEmploymentHistory.StartDate = Date.ParseExact(lstStuff.SubItems(11).Text, My.Settings.DateFormat, Provider)
                         pEmploymentHistory.EmploymentID = 0
                     End If
                     If lstStuff.SubItems(12).Text.Trim.Length > 0 Then
@@ -557,9 +561,9 @@ Partial Public Class frmBulkUploader
             lblPath.Text = OpenBox.FileName
             FileInputFunction.Invoke(OpenBox.FileName)
             txtLog.Text = txtLog.Text.Trim
-            ' Anything logged by the loader keeps the Import button from being enabled. It is
-            ' enabled only when the load wrote nothing to the log.
-            If txtLog.Text.Length = 0 Then ImportButton.Enabled = True
+            ' Anything logged by the loader disables the Import button. It is enabled only when
+            ' the load wrote nothing to the log.
+            ImportButton.Enabled = txtLog.Text.Length = 0
         Else
             ImportButton.Enabled = False
         End If

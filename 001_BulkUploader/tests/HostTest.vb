@@ -18,6 +18,8 @@ Public MustInherit Class HostTest
         ' Mono's file dialog falls back to the Desktop when the folder it last used (an earlier
         ' test's) is gone, and refuses to open a file while that folder is missing too.
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+        ' A date format that an earlier test typed and imported with is not saved.
+        Global.BulkUploader.My.MySettings.Default.Reload()
         ' The host creates its database from the seed on first use.
         Call New HRAPI.CSettings().GetSetting(0)
     End Sub

@@ -123,6 +123,24 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Sub DatesThatFailTheFormatAtImportAreNotTakenFromTheRowBefore()
+        Pick(Uploader.cmdEmployeeBrowse, "E301|Ann|One|3/4/1980|F|1|2|Single|3|a@b.c|Sales Clerk|1/3/2020", "E302|Ben|Two|13/4/1981|M|4|5|Single|6|b@b.c|Sales Clerk|13/3/2020")
+        Assert.Equal("", Uploader.txtLog.Text)
+        ' Import reads the format box again, and the second row's dates no longer fit it.
+        Uploader.txtDateFormatDate.Text = "M/d/yyyy"
+        Uploader.cmdEmployeeImport.PerformClick()
+        Assert.Equal("One 1980-03-04 2020-01-03,Two  ", Scalar("SELECT group_concat(e.Surname || ' ' || IFNULL(e.DateofBirth, '') || ' ' || IFNULL(h.StartDate, '')) FROM Employees e LEFT JOIN EmploymentHistory h ON h.CandidateID = e.CandidateID WHERE e.EmployeeNumber IN ('E301', 'E302')"))
+    End Sub
+
+    <Fact>
+    Sub BadFileAfterACleanOneDisablesImport()
+        Pick(Uploader.cmdBrowseLoanBalances, "E002|800|7000")
+        Assert.True(Uploader.cmdImportLoanBalances.Enabled)
+        Pick(Uploader.cmdBrowseLoanBalances, "E002|800|lots")
+        Assert.False(Uploader.cmdImportLoanBalances.Enabled)
+    End Sub
+
+    <Fact>
     Sub RecordCountIsTheRowsOfTheFile()
         Pick(Uploader.cmdBrowseLoanBalances, "E002|800|7000", "E003|1|2")
         Assert.Equal("2", Uploader.lblRecords.Text)
