@@ -13,10 +13,10 @@ Public Class frmExternalPayrollDashboard
     Private Sub mnuUpdatePayroll_Click(sender As Object, e As EventArgs) Handles mnuUpdatePayroll.Click
         Try
             Dim SQL As New HRAPI.CSQL
-            ' Shell returns once the process has started, so TaskCompleted runs before the payroll
-            ' update finishes. ApplicationFolder must end with a path separator, because nothing
-            ' is inserted before the file name.
-            Shell(SQL.MyAppData.ApplicationFolder & "WACommandPrompt.exe payroll", AppWinStyle.Hide)
+            ' Shell waits for the process to exit, so TaskCompleted runs after the payroll update
+            ' finishes. ApplicationFolder must end with a path separator, because nothing is
+            ' inserted before the file name.
+            Shell(SQL.MyAppData.ApplicationFolder & "WACommandPrompt.exe payroll", AppWinStyle.Hide, True)
 
             MyInterface.TaskCompleted()
         Catch ex As Exception

@@ -114,15 +114,10 @@ Public Class MenuTests
     <Fact>
     Sub UpdatePayrollRunsTheStoredPayrollCommand()
         ImportRows()
-        OnDashboard(Sub(Dashboard)
-                        Dashboard.mnuUpdatePayroll.PerformClick()
-                        Dim Started As Date = Date.Now
-                        While Not HostLog().Contains("WACommandPrompt ran payroll") AndAlso Date.Now - Started < TimeSpan.FromSeconds(20)
-                            Threading.Thread.Sleep(100)
-                        End While
-                    End Sub)
-        Assert.Contains("Task completed", HostLog())
-        Assert.Contains("WACommandPrompt ran payroll", HostLog())
+        OnDashboard(Sub(Dashboard) Dashboard.mnuUpdatePayroll.PerformClick())
+        ' The task is completed only once the command has run.
+        Dim Log As String = HostLog()
+        Assert.InRange(Log.IndexOf("WACommandPrompt ran payroll"), 0, Log.LastIndexOf("Task completed"))
         Assert.Equal("3 1", Scalar("SELECT Earnings || ' ' || Deductions FROM PayrollRuns"))
     End Sub
 
