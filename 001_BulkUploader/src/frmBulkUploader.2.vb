@@ -100,6 +100,7 @@ Partial Public Class frmBulkUploader
 
             Catch ex As Exception
                 MyEmployeeDetails = Nothing
+                LogLine(i + 1, Rows(i))
             End Try
 
 
@@ -575,9 +576,9 @@ Partial Public Class frmBulkUploader
 
     Private Sub TaskCompleted(ByRef ImportButton As Button)
 
-        ' StartTask switched notifications off for the batch. This sets the setting back to True
-        ' regardless of its earlier value.
-        EnableNotifications()
+        ' StartTask switched notifications off for the batch. This switches them back on when
+        ' the user has them enabled.
+        If chkEnableNotifications.Checked Then EnableNotifications()
         Cursor = Cursors.Default
         ' Disabling the button stops the same preview from being imported twice.
         ImportButton.Enabled = False

@@ -288,12 +288,12 @@ Partial Class frmBulkUploader
 
     Private Sub chkPeriod_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkPeriod.CheckedChanged
         If chkPeriod.Checked = True Then
-            lvwLeaveInfo.Columns(3).Width = 0
             lvwLeaveInfo.Columns(2).Text = "Period"
-            ' Period mode clears and disables the combined option, because column 3 is already
-            ' hidden.
+            ' Period mode clears and disables the combined option, because column 3 is hidden
+            ' here, after the combined handler has run.
             chkStartDateEndDateCombined.Checked = False
             chkStartDateEndDateCombined.Enabled = False
+            lvwLeaveInfo.Columns(3).Width = 0
             ' This sets a day and month format without leading zeros. Unchecking the period option
             ' does not restore the previous text.
             txtDateFormatDate.Text = "d/M/yyyy"
