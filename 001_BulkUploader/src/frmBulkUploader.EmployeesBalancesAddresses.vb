@@ -244,7 +244,7 @@ Partial Public Class frmBulkUploader
                 pRecord.Email = lstStuff.SubItems(9).Text.Trim
                 ' A blank business unit falls back to the default business unit from settings.
                 If lstStuff.SubItems(14).Text.Trim.Length > 0 Then
-                    BusinessUnit = lstStuff.SubItems(14).Text.Trim.ToString
+                    BusinessUnit = lstStuff.SubItems(14).Text.Trim
                     pBusinessUnitMapping = New CBusinessUnitMapping(BusinessUnit)
                     pRecord.BusinessUnitID = pBusinessUnitMapping.BusinessUnitID
                 Else
@@ -539,13 +539,11 @@ Partial Public Class frmBulkUploader
     End Sub
 
     Private Sub cmdBrowseBalances_Click(sender As Object, e As EventArgs) Handles cmdBrowseBalances.Click
-        Dim pFileInputDelegate As New FileInputDelegate(AddressOf LoadBalancesFile)
-        GetRawData(pFileInputDelegate, cmdImportBalances)
+        GetRawData(AddressOf LoadBalancesFile, cmdImportBalances)
     End Sub
 
     Private Sub cmdBrowseAddress_Click(sender As Object, e As EventArgs) Handles cmdBrowseAddress.Click
-        Dim pFileInputDelegate As New FileInputDelegate(AddressOf LoadAddressFile)
-        GetRawData(pFileInputDelegate, cmdImportAddress)
+        GetRawData(AddressOf LoadAddressFile, cmdImportAddress)
     End Sub
 
     ''' <summary>
@@ -692,8 +690,7 @@ Partial Public Class frmBulkUploader
     End Sub
 
     Private Sub cmdBrowseLoanBalances_Click(sender As Object, e As EventArgs) Handles cmdBrowseLoanBalances.Click
-        Dim pFileInputDelegate As New FileInputDelegate(AddressOf LoadLoanBalancesFile)
-        GetRawData(pFileInputDelegate, cmdImportLoanBalances)
+        GetRawData(AddressOf LoadLoanBalancesFile, cmdImportLoanBalances)
     End Sub
 
     Private Sub SelectFile()
