@@ -58,7 +58,7 @@ Partial Public Class frmBulkUploader
 
     Private Sub LoadStartDateFile(ByVal ImportFile As String)
 
-        Dim CandidateID As String
+        Dim EmployeeNumber As String
         Dim StartDate As String
 
         LoadRows(ImportFile)
@@ -71,17 +71,17 @@ Partial Public Class frmBulkUploader
 
                     LoadRowData()
 
-                    CandidateID = RowData(0).Trim
+                    EmployeeNumber = RowData(0).Trim
                     StartDate = RowData(1).Trim
 
                     ' An empty second field falls back to the last field. A row with fields 123,
                     ' empty, empty, 15/03/2020 previews 15/03/2020 as the start date.
                     If StartDate.Trim.Length = 0 Then StartDate = RowData(RowData.GetUpperBound(0)).Trim
 
-                    MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                    MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
                     ' Log the row
-                    lstStuff = lvwStartDates.Items.Add(CandidateID)
+                    lstStuff = lvwStartDates.Items.Add(EmployeeNumber)
                     lstStuff.SubItems.Add(StartDate)
                     lstStuff.SubItems.Add(MyEmployeeDetails.CandidateID)
                     lstStuff.SubItems.Add(MyEmployeeDetails.DaysOfService)
@@ -118,7 +118,7 @@ Partial Public Class frmBulkUploader
 
         Try
 
-            Dim CandidateID As String
+            Dim EmployeeNumber As String
 
             Dim DateSplit() As String
             Dim LeaveTypeID As String
@@ -137,7 +137,7 @@ Partial Public Class frmBulkUploader
 
                         LoadRowData()
 
-                        CandidateID = RowData(0).Trim
+                        EmployeeNumber = RowData(0).Trim
                         LeaveTypeID = RowData(1).Trim
                         If chkStartDateEndDateCombined.Checked Then
 
@@ -226,10 +226,10 @@ Partial Public Class frmBulkUploader
                         End If
 
 
-                        MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                        MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
                         ' Log the row
-                        lstStuff = lvwLeaveInfo.Items.Add(CandidateID)
+                        lstStuff = lvwLeaveInfo.Items.Add(EmployeeNumber)
                         lstStuff.SubItems.Add(LeaveTypeID)
                         lstStuff.SubItems.Add(StartDate)
                         lstStuff.SubItems.Add(EndDate)
@@ -439,7 +439,7 @@ Partial Public Class frmBulkUploader
         Dim MyEmployeeDetails As CEmployeeDetails
         Dim Detail As ListViewItem
 
-        Dim CandidateID As String
+        Dim EmployeeNumber As String
         Dim StartDate As Date
 
         StartTask()
@@ -448,11 +448,11 @@ Partial Public Class frmBulkUploader
 
             Try
 
-                CandidateID = Detail.SubItems(0).Text
+                EmployeeNumber = Detail.SubItems(0).Text
 
                 StartDate = Date.ParseExact(Detail.SubItems(1).Text, My.Settings.DateFormat, Provider)
 
-                MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
                 ' Only found employees with no days of service get a start date. Every other row
                 ' keeps Waiting rather than showing Failed.
@@ -487,7 +487,7 @@ Partial Public Class frmBulkUploader
         Dim MyPayroll As CPayroll
         Dim Detail As ListViewItem
 
-        Dim CandidateID As String
+        Dim EmployeeNumber As String
         Dim StartDate As Date
 
         StartTask()
@@ -496,10 +496,10 @@ Partial Public Class frmBulkUploader
 
             Try
 
-                CandidateID = Detail.SubItems(0).Text
+                EmployeeNumber = Detail.SubItems(0).Text
                 StartDate = Date.ParseExact(Detail.SubItems(1).Text, My.Settings.DateFormat, Provider)
 
-                MyPayroll = New CPayroll(CandidateID)
+                MyPayroll = New CPayroll(EmployeeNumber)
 
 
                 ' CandidateID 0 means no payroll record was found, and such rows stay Waiting.
@@ -531,7 +531,7 @@ Partial Public Class frmBulkUploader
         Dim MyEmployeeDetails As CEmployeeDetails
         Dim Detail As ListViewItem
 
-        Dim CandidateID As String
+        Dim EmployeeNumber As String
         Dim EndDate As Date
 
         StartTask()
@@ -540,11 +540,11 @@ Partial Public Class frmBulkUploader
 
             Try
 
-                CandidateID = Detail.SubItems(0).Text
+                EmployeeNumber = Detail.SubItems(0).Text
 
                 EndDate = Date.ParseExact(Detail.SubItems(1).Text, My.Settings.DateFormat, Provider)
 
-                MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
 
                 ' An end date needs an existing employment record. The history is loaded by that
@@ -617,7 +617,7 @@ Partial Public Class frmBulkUploader
         Dim MyEmployeeDetails As CEmployeeDetails
         Dim Detail As ListViewItem
 
-        Dim CandidateID As String
+        Dim EmployeeNumber As String
         Dim StartDate, EndDate As Date
         Dim LeaveType As String
         Dim Days, Cashvalue As Double
@@ -630,7 +630,7 @@ Partial Public Class frmBulkUploader
 
             Try
 
-                CandidateID = Detail.SubItems(0).Text
+                EmployeeNumber = Detail.SubItems(0).Text
                 LeaveType = Detail.SubItems(1).Text
 
                 StartDate = Date.ParseExact(Detail.SubItems(2).Text, My.Settings.DateFormat, Provider)
@@ -639,7 +639,7 @@ Partial Public Class frmBulkUploader
                 Days = CDbl(Detail.SubItems(4).Text)
                 Cashvalue = CDbl(Detail.SubItems(5).Text)
 
-                MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
                 MyLeaveApplication = New CLeaveApplications
 
@@ -685,7 +685,7 @@ Partial Public Class frmBulkUploader
 
         Try
 
-            Dim CandidateID As String
+            Dim EmployeeNumber As String
             Dim Email As String
             Dim Mobile As String
 
@@ -698,14 +698,14 @@ Partial Public Class frmBulkUploader
                     If Rows(i).Trim.Length > 0 Then
 
                         LoadRowData()
-                        CandidateID = RowData(0).Trim
+                        EmployeeNumber = RowData(0).Trim
                         Email = RowData(1).Trim
                         Mobile = RowData(2).Trim
 
-                        MyEmployeeDetails = New CEmployeeDetails(CandidateID)
+                        MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
 
                         ' Log the row
-                        lstStuff = lvwEmails.Items.Add(CandidateID)
+                        lstStuff = lvwEmails.Items.Add(EmployeeNumber)
                         lstStuff.SubItems.Add(Email)
                         lstStuff.SubItems.Add(Mobile)
                         lstStuff.SubItems.Add(MyEmployeeDetails.CandidateID)

@@ -407,11 +407,11 @@ Partial Public Class frmBulkUploader
     ''' gives E1, Ann and 5.
     ''' </summary>
     Private Sub LoadRowData()
-        Dim TotalValues As Integer
+        Dim FieldIndex As Integer
         RowData = Rows(i).Trim.Split(vbTab)
-        For TotalValues = 0 To RowData.GetUpperBound(0)
-            RowData(TotalValues) = RowData(TotalValues).Replace("""", "")
-            RowData(TotalValues) = RowData(TotalValues).Trim
+        For FieldIndex = 0 To RowData.GetUpperBound(0)
+            RowData(FieldIndex) = RowData(FieldIndex).Replace("""", "")
+            RowData(FieldIndex) = RowData(FieldIndex).Trim
         Next
         ' A Value outside the bar's Minimum to Maximum range throws, and the caller's Catch then
         ' handles it.
@@ -421,43 +421,43 @@ Partial Public Class frmBulkUploader
     Private Sub LoadBankDetails(ByVal ImportFile As String)
         Try
             Dim EmployeeNumber As String
-            Dim BeneficiaryName As String
             Dim Bank As String
+            Dim BranchCode As String
             Dim AccountNumber As String
-            Dim BranchCode As String = ""
-            Dim Amount As String = ""
+            Dim TaxNumber As String = ""
+            Dim BasicSalary As String = ""
             LoadRows(ImportFile)
             For i = StartRow To Rows.GetUpperBound(0)
                 Try
                     If Rows(i).Trim.Length > 0 Then
                         LoadRowData()
                         EmployeeNumber = RowData(0).Trim
-                        BeneficiaryName = RowData(1).Trim
-                        Bank = RowData(2).Trim
+                        Bank = RowData(1).Trim
+                        BranchCode = RowData(2).Trim
                         AccountNumber = RowData(3).Trim
                         If Not RowData.GetUpperBound(0) < 4 Then
-                            BranchCode = RowData(4).Trim
+                            TaxNumber = RowData(4).Trim
                         Else
-                            BranchCode = ""
+                            TaxNumber = ""
                         End If
                         If Not RowData.GetUpperBound(0) < 5 Then
-                            Amount = RowData(5).Trim
+                            BasicSalary = RowData(5).Trim
                         Else
-                            ' A missing amount becomes 0 so that the numeric check below passes. A
-                            ' missing branch code stays blank.
-                            Amount = "0"
+                            ' A missing basic salary becomes 0 so that the numeric check below
+                            ' passes. A missing tax number stays blank.
+                            BasicSalary = "0"
                         End If
                         MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
                         lstStuff = lvwBankDetails.Items.Add(EmployeeNumber)
-                        lstStuff.SubItems.Add(BeneficiaryName)
                         lstStuff.SubItems.Add(Bank)
-                        lstStuff.SubItems.Add(AccountNumber)
                         lstStuff.SubItems.Add(BranchCode)
-                        lstStuff.SubItems.Add(Amount)
+                        lstStuff.SubItems.Add(AccountNumber)
+                        lstStuff.SubItems.Add(TaxNumber)
+                        lstStuff.SubItems.Add(BasicSalary)
                         lstStuff.SubItems.Add(MyEmployeeDetails.CandidateID)
                         lstStuff.SubItems.Add("Waiting")
                         LogLine(MyEmployeeDetails, i + 1, Rows(i))
-                        CheckNumeric(Amount, i + 1, Rows(i))
+                        CheckNumeric(BasicSalary, i + 1, Rows(i))
                         MyEmployeeDetails = Nothing
                     End If
                 Catch ex As Exception
@@ -474,7 +474,7 @@ Partial Public Class frmBulkUploader
 
     Private Sub LoadEarningsDeductions(ByVal ImportFile As String)
         Try
-            Dim Description As String
+            Dim Code As String
             Dim EmployeeNumber As String
             Dim Amount As String
             LoadRows(ImportFile)
@@ -483,11 +483,11 @@ Partial Public Class frmBulkUploader
                     If Rows(i).Trim.Length > 0 Then
                         LoadRowData()
                         EmployeeNumber = RowData(0).Trim
-                        Description = RowData(1).Trim
+                        Code = RowData(1).Trim
                         Amount = RowData(2).Trim
                         MyEmployeeDetails = New CEmployeeDetails(EmployeeNumber)
                         lstStuff = lvwEarningsDeductions.Items.Add(EmployeeNumber)
-                        lstStuff.SubItems.Add(Description)
+                        lstStuff.SubItems.Add(Code)
                         lstStuff.SubItems.Add(Amount)
                         lstStuff.SubItems.Add(MyEmployeeDetails.CandidateID)
                         lstStuff.SubItems.Add("Waiting")

@@ -66,9 +66,9 @@ Partial Class frmBulkUploader
 
     Private Sub cmdImportBankDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImportBankDetails.Click
         Dim EmployeeNumber As String
-        Dim MyEmployee As CPayroll
+        Dim MyPayroll As CPayroll
         Dim lstStuff As ListViewItem
-        Dim Salary As String
+        Dim CandidateID As String
 
         StartTask()
         For Each lstStuff In lvwBankDetails.Items
@@ -76,15 +76,15 @@ Partial Class frmBulkUploader
                 'break down each item
                 EmployeeNumber = lstStuff.SubItems(0).Text
 
-                Salary = lstStuff.SubItems(6).Text
-                ' Salary is text compared to a number, so non-numeric text throws and the row is
-                ' marked Failed. Rows with zero or negative salary are skipped and their status
-                ' cell is left unchanged.
-                If Salary > 0 Then
+                CandidateID = lstStuff.SubItems(6).Text
+                ' The looked-up CandidateID is text compared to a number, so non-numeric text throws
+                ' and the row is marked Failed. Rows whose CandidateID is 0 or less are skipped and
+                ' their status cell is left unchanged.
+                If CandidateID > 0 Then
 
 
-                    MyEmployee = New CPayroll(EmployeeNumber)
-                    With MyEmployee
+                    MyPayroll = New CPayroll(EmployeeNumber)
+                    With MyPayroll
                         .Bank = lstStuff.SubItems(1).Text.Trim
                         .BranchCode = lstStuff.SubItems(2).Text.Trim
                         .AccountNumber = lstStuff.SubItems(3).Text.Trim
