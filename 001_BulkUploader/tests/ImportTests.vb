@@ -1,4 +1,4 @@
-' B3-B6, B9, B11-B14: each import tab loads a file of its own through its Browse button, imports it
+' Each import tab loads a file of its own through its Browse button, imports it
 ' with its Import button, and the rows land in the host database. Then the rules its loader checks.
 ' Seed: E002 (CandidateID 2) has an open employment row, a payroll row and a loan; E003 (3) has none.
 

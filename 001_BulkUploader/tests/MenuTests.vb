@@ -1,4 +1,4 @@
-' B15-B21: the uploader's settings, notifications, export and file view, and the external payroll
+' The uploader's settings, notifications, export and file view, and the external payroll
 ' dashboard it opens.
 Imports System.Runtime.ExceptionServices
 

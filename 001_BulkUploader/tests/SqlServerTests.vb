@@ -1,4 +1,4 @@
-' B7, B8 and B10: the contact details, addresses and leave balances imports, which go to SQL Server. Each
+' The contact details, addresses and leave balances imports, which go to SQL Server. Each
 ' test starts the SQL Server stand-in on a free port, on the test's own database, and stops it after.
 Imports System.Diagnostics
 

@@ -1,4 +1,4 @@
-' B1 and B2: the uploader opens behind its permission check and imports a full employee file.
+' The uploader opens behind its permission check and imports a full employee file.
 
 Public Class OpenTests
     Inherits HostTest

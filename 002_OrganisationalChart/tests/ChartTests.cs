@@ -1,4 +1,4 @@
-// O1-O8: the Organisational Chart window, driven through its lists and menus, on a fresh host database.
+// The Organisational Chart window, driven through its lists and menus, on a fresh host database.
 using System;
 using System.Collections.Generic;
 using System.IO;
