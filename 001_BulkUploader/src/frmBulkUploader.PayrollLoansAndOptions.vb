@@ -4,8 +4,6 @@ Imports HRAPI
 Partial Class frmBulkUploader
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub cmdBrowseEarningsDeductions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseEarningsDeductions.Click
         GetRawData(AddressOf LoadEarningsDeductions, cmdImportEarningsDeductions)
     End Sub

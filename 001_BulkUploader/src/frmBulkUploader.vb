@@ -17,6 +17,7 @@ Partial Public Class frmBulkUploader
     Dim i As Integer
     Dim lstStuff As ListViewItem
 
+    'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents LSEmployeeNumber As Windows.Forms.ColumnHeader
