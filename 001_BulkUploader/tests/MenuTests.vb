@@ -32,10 +32,10 @@ Public Class MenuTests
     Sub NotificationsCheckBoxSavesTheHostSetting()
         Dim Uploader = OpenUploader()
         Uploader.chkEnableNotifications.Checked = False
-        Assert.Equal("False", Scalar("SELECT Value FROM Settings WHERE SettingKey = 101"))
+        Assert.Equal("False", New HRAPI.CSettings().GetSetting(HRAPI.MySettingsProperty.NotificationsEnabled))
         Assert.Contains("Notification: Disable Notifications", HostLog())
         Uploader.chkEnableNotifications.Checked = True
-        Assert.Equal("True", Scalar("SELECT Value FROM Settings WHERE SettingKey = 101"))
+        Assert.Equal("True", New HRAPI.CSettings().GetSetting(HRAPI.MySettingsProperty.NotificationsEnabled))
         Assert.Contains("Notification: Enable Notifications", HostLog())
     End Sub
 

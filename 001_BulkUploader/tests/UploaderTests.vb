@@ -30,7 +30,9 @@ Public Class OpenTests
 
     <Fact>
     Sub LoansDisabledRemovesTheLoanTabsAndHiddenDashboardHidesItsMenu()
-        Scalar("UPDATE Settings SET Value = 'false' WHERE SettingKey = 103; UPDATE Settings SET Value = 'True' WHERE SettingKey = 102")
+        Dim Settings As New HRAPI.CSettings
+        Settings.Save(HRAPI.MySettingsProperty.LoansEnabled, "false")
+        Settings.Save(HRAPI.MySettingsProperty.HideExternalDashboard, "True")
         Dim Pages As String() = Nothing, DashboardVisible As Boolean = True
         RunFill(Sub(Uploader)
                     Pages = Uploader.TabControl1.TabPages.Cast(Of TabPage).Select(Function(Page) Page.Name).ToArray()
